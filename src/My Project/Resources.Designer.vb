@@ -1,0 +1,32 @@
+Namespace My.Resources
+
+    '''<summary>
+    '''  A strongly-typed resource class, for looking up the images in My Project\Resources.resx.
+    '''</summary>
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module Resources
+
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    resourceMan = New Global.System.Resources.ResourceManager("BitcoinRT.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property _112_Plus_Green() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("_112_Plus_Green"), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property noresults_uncompressed() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("noresults_uncompressed"), System.Drawing.Bitmap)
+            End Get
+        End Property
+    End Module
+End Namespace
