@@ -139,7 +139,7 @@ Public Class Form1
                 Dim lines As String() = File.ReadAllLines(File_AddressDat)
 
                 ' The edit box gets the same list with one address per line.
-                Form2.txtAddresses.Text = Replace(String.Join("|", lines).TrimEnd("|"c), "|", vbCr)
+                Form2.txtAddresses.Text = Replace(String.Join("|", lines).TrimEnd("|"c), "|", vbCrLf)
                 ' Lines are kept pipe-separated, the form the multiaddr "active" parameter takes;
                 ' trailing pipes from empty last lines are trimmed.
                 Addresses = String.Join("|", lines).TrimEnd("|"c)
