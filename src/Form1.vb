@@ -18,9 +18,10 @@ Public Class Form1
     Public Const File_LogDat As String = "log.dat"
     Public Const Title As String = "Bitcoin RT"
 
-    Public Const CoinbaseAPIURL As String = "https://coinbase.com/api/v1/prices/spot_rate"
+    ' Each service URL can be pointed elsewhere by an environment variable of the same name.
+    Public Shared ReadOnly CoinbaseAPIURL As String = If(Environment.GetEnvironmentVariable("CoinbaseAPIURL"), "https://coinbase.com/api/v1/prices/spot_rate")
 
-    Public Const BlockchainMultiAddressURL As String = "https://blockchain.info/multiaddr?active={0}"
+    Public Shared ReadOnly BlockchainMultiAddressURL As String = If(Environment.GetEnvironmentVariable("BlockchainMultiAddressURL"), "https://blockchain.info/multiaddr?active={0}")
 
     ''' <summary>
     ''' Fetches the price, then the summed balance of all addresses; any failure is logged and the
