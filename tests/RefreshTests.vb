@@ -34,11 +34,17 @@ Public Class RefreshTests
     End Sub
 
     ''' <summary>
-    ''' Starts the stand-in on the fixture's port with a ledger of two addresses, the second
-    ''' holding the given balance, and waits until it answers.
+    ''' Writes the stand-in's ledger: price 600.00 and two addresses, 1.0 coin and the given balance.
+    ''' </summary>
+    Private Shared Sub WriteLedger(ByVal secondBalance As Long)
+        File.WriteAllLines("ledger.txt", {"price 600.00", "addrA 100000000", "addrB " & secondBalance})
+    End Sub
+
+    ''' <summary>
+    ''' Starts the stand-in on the fixture's port with that ledger and waits until it answers.
     ''' </summary>
     Private Function StartService(ByVal secondBalance As Long) As Process
-        File.WriteAllLines("ledger.txt", {"price 600.00", "addrA 100000000", "addrB " & secondBalance})
+        WriteLedger(secondBalance)
         Dim service = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" {1} ledger.txt", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ServiceStub.exe"), Me.Service.Port)) With {.UseShellExecute = False})
         For attempt = 1 To 100
             Try
@@ -72,7 +78,7 @@ Public Class RefreshTests
             Assert.Equal("$900.00", form.txtValue.Text)
             Assert.Equal(String.Empty, form.NotifyIcon1.BalloonTipText)
 
-            File.WriteAllLines("ledger.txt", {"price 600.00", "addrA 100000000", "addrB 20000000"})
+            WriteLedger(20000000)
             form.UpdateData()
 
             Assert.Equal("1.2", form.txtBalance.Text)
