@@ -159,7 +159,9 @@ Public Class Form1
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         If Not Addresses.Length > 0 Then
+            Timer1.Enabled = False
             AddAddress()
+            Timer1.Enabled = True
         End If
 
         txtBalance.Text = "Refreshing..."
