@@ -31,7 +31,7 @@ Public Class Form1
         Me.Cursor = Cursors.WaitCursor
         Try
 
-            Dim Price As String = GetSpotPrice()
+            Dim Price As Double = Double.Parse(GetSpotPrice(), Globalization.CultureInfo.InvariantCulture)
 
             Dim money As Long = 0
             Dim jsonProfile As New MultiBitcoin.Bitcoin
@@ -51,7 +51,7 @@ Public Class Form1
 
             txtBalance.Text = String.Format("{0}", (money / Divisor))
             txtCurrentPrice.Text = String.Format("{0}", FormatCurrency(Price, 2, , , TriState.True))
-            ' Price is a string and is converted to a number here; 1.5 coins at 600 gives $900.00.
+            ' Price was read with the invariant culture above; 1.5 coins at 600 gives $900.00.
             txtValue.Text = String.Format("{0}", FormatCurrency(((money / Divisor) * Price), 2, , , TriState.True))
 
             ' _Balance starts at 0, so the first successful refresh only records the balance and

@@ -83,6 +83,12 @@ Public Class RefreshTests
 
             Assert.Equal("1.2", form.txtBalance.Text)
             Assert.Equal("New balance is:1.2  -0.3", form.NotifyIcon1.BalloonTipText)
+
+            ' The service's price "600.00" keeps its dot where the local decimal sign is a comma.
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            form.UpdateData()
+
+            Assert.StartsWith("720,00", form.txtValue.Text)
         Finally
             StopService(service)
         End Try
