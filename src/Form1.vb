@@ -11,7 +11,7 @@ Public Class Form1
     ''' </summary>
     Public Divisor As Long = 100000000
 
-    Private _Balance As Long = 0
+    Private _Balance As Long = -1
 
     Public Addresses As String = String.Empty
     Public Const File_AddressDat As String = "addresses.dat"
@@ -54,9 +54,9 @@ Public Class Form1
             ' Price was read with the invariant culture above; 1.5 coins at 600 gives $900.00.
             txtValue.Text = String.Format("{0}", FormatCurrency(((money / Divisor) * Price), 2, , , TriState.True))
 
-            ' _Balance starts at 0, so the first successful refresh only records the balance and
+            ' _Balance starts at -1, so the first successful refresh only records the balance and
             ' shows no balloon.
-            If (_Balance <> money And _Balance <> 0) Then
+            If (_Balance <> money And _Balance <> -1) Then
                 Me.NotifyIcon1.BalloonTipIcon = ToolTipIcon.Info
                 Me.NotifyIcon1.BalloonTipText = "New balance is:" & (money / Divisor) & " " & CalcBalanceChange((_Balance / Divisor), (money / Divisor))
                 Me.NotifyIcon1.BalloonTipTitle = "Bitcoin RT - Balance change notification"
