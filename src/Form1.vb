@@ -208,9 +208,9 @@ Public Class Form1
     ''' Writes to the list and appends a timestamped line to log.dat; errors are swallowed so
     ''' logging from a Catch block cannot throw again.
     ''' </summary>
-    Public Sub Log(ByVal Ex As String)
+    Public Sub Log(ByVal Message As String)
         Try
-            ListBox1.Items.Add(Ex)
+            ListBox1.Items.Add(Message)
             ListBox1.SelectedIndex = ListBox1.Items.Count - 1
 
             If Not File.Exists(File_LogDat) Then
@@ -219,10 +219,10 @@ Public Class Form1
 
             Dim sw As StreamWriter = File.AppendText(File_LogDat)
             sw.AutoFlush = True
-            sw.WriteLine(String.Format("{0} - {1}", Now, Ex))
+            sw.WriteLine(String.Format("{0} - {1}", Now, Message))
             sw.Close()
 
-        Catch ex1 As Exception
+        Catch ex As Exception
 
         End Try
     End Sub
