@@ -34,7 +34,7 @@ Public Class Form1
             Dim Price As Double = Double.Parse(GetSpotPrice(), Globalization.CultureInfo.InvariantCulture)
 
             Dim money As Long = 0
-            Dim jsonProfile As New MultiBitcoin.Bitcoin
+            Dim multiAddress As New MultiBitcoin.Bitcoin
             Dim content As String = String.Empty
 
             Using client As New WebClient()
@@ -43,9 +43,9 @@ Public Class Form1
                 content = client.DownloadString(url)
             End Using
 
-            jsonProfile = JsonConvert.DeserializeObject(Of MultiBitcoin.Bitcoin)(content)
+            multiAddress = JsonConvert.DeserializeObject(Of MultiBitcoin.Bitcoin)(content)
 
-            For Each Address As MultiBitcoin.Address In jsonProfile.addresses
+            For Each Address As MultiBitcoin.Address In multiAddress.addresses
                 money += Address.final_balance
             Next
 
